@@ -244,6 +244,53 @@ Public Class Form1
 
     End Sub
     ''' <summary>
+    ''' Removes the text boxes that the headers and footers of the new document already hold, page
+    ''' by page, as a form saved from an earlier result carries them. Other shapes stay.
+    ''' </summary>
+    Private Sub delete_Textfelder()
+        For i As Integer = 1 To objWord.ActiveDocument.BuiltInDocumentProperties("Number of Pages").Value
+            objWord.Selection.GoTo(What:=wdGoToPage, Name:=CStr(i))
+            For Each Ansicht In {wdSeekCurrentPageHeader, wdSeekCurrentPageFooter}
+                objWord.ActiveWindow.ActivePane.View.SeekView = Ansicht
+                Dim Formen = objWord.Selection.HeaderFooter.Shapes
+                For s As Integer = Formen.Count To 1 Step -1
+                    If Formen(s).Type = Core.MsoShapeType.msoTextBox Then Formen(s).Delete()
+                Next
+            Next
+            objWord.ActiveWindow.ActivePane.View.SeekView = wdSeekMainDocument
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Adds the barcode's text box to the footer of the page the selection is on, at the BC fields'
+    ''' position and size in points. Layouts 2 and 3 turn its text downward, as the preview turns
+    ''' them a quarter clockwise.
+    ''' </summary>
+    Private Sub insert_Textfield()
+        HeaderFooterAnzeigen()
+        Dim Richtung = If(BarcodeFormatn < 2, Core.MsoTextOrientation.msoTextOrientationHorizontal, Core.MsoTextOrientation.msoTextOrientationDownward)
+        Textboxes(Textboxesi) = objWord.Selection.HeaderFooter.Shapes.AddTextbox(Richtung, Public_barcodeleft, Public_barcodetop, Public_barcodewidth, Public_barcodeheight).Name
+        Textboxesi = Textboxesi + 1
+    End Sub
+
+    ''' <summary>
+    ''' Fills the text box Textboxes(Textboxesi) on the current page with a table of one row and two
+    ''' cells: the barcode picture at the edge length, and the caption in the chosen font and size.
+    ''' Layouts 0 and 3 have the barcode in cell 2, layouts 1 and 2 in cell 1.
+    ''' </summary>
+    Private Sub Insert_Datamatrix()
+        Tbl = docWord.Tables.Add(objWord.Selection.HeaderFooter.Shapes(Textboxes(Textboxesi)).TextFrame.TextRange, 1, 2)
+        Dim Bildzelle As Integer = If(BarcodeFormatn = 0 Or BarcodeFormatn = 3, 2, 1)
+        Dim Bild = Tbl.Cell(1, Bildzelle).Range.InlineShapes.AddPicture("h:\tssettings\img1.png")
+        Bild.Width = txtbckantenlänge.Text * 10 * IMGISZE_pOINT
+        Bild.Height = Bild.Width
+        With Tbl.Cell(1, 3 - Bildzelle).Range
+            .Text = BarcodeBeschriftung
+            .Font.Name = cbboxFont.Text
+            .Font.Size = cbboxfontsize.Text
+        End With
+    End Sub
+    ''' <summary>
     ''' Keeps only the digits and pads an odd count with a leading "0". Each digit pair 00–89
     ''' becomes Chr(pair + 33) and 90–99 becomes Chr(pair + 71), e.g. "1234" gives "{-C} ". The loop
     ''' index and buffers are class fields, overwritten on every call.
@@ -488,6 +535,9 @@ Public Class Form1
         width = 0
         Dim label_line_1 As New System.Drawing.Font(fontname, FontSize)
         Public_barcodewidth = TXTBCWidth.Text
+        Public_barcodeleft = TXTBCLeft.Text
+        Public_barcodetop = txtBCTop.Text
+        Public_barcodeheight = TXTBCHeight.Text
 
 
         Dim ImpObjekt As System.Drawing.Bitmap = Datamatrix_Generator_1(Height, width)
