@@ -41,6 +41,7 @@ Public Class PreviewTests
     Public Sub Short_document_id_is_padded_with_question_marks()
         Using form As New Form1()
             form.Show()
+            form.txtbckantenlänge.Text = "5"
             form.txtDokumentID.Text = "OFFEDK00020140"
             Assert.StartsWith("imaq$00020140????????$0001$", ReadBack())
         End Using
