@@ -22,6 +22,16 @@ Namespace My
 #End If
 #End Region
 
+        ''' <summary>
+        ''' Mono writes a setting that still holds its default as an empty value, and the next start
+        ''' would read "" for it. Setting each value to itself makes it written as it is.
+        ''' </summary>
+        Private Sub MySettings_SettingsSaving(sender As Object, e As Global.System.ComponentModel.CancelEventArgs) Handles Me.SettingsSaving
+            For Each value As Global.System.Configuration.SettingsPropertyValue In PropertyValues
+                value.PropertyValue = value.PropertyValue
+            Next
+        End Sub
+
         Public Shared ReadOnly Property [Default]() As MySettings
             Get
 #If _MyType = "WindowsForms" Then
