@@ -225,7 +225,7 @@ Namespace Microsoft.Office.Interop.Word
                 Console.WriteLine("  {0} shape ""{1}"": {2}, left {3}, top {4}, {5} x {6} pt, text {7}", If(IsHeader, "Header", "Footer"), shape.Name, shape.Type, shape.Left, shape.Top, shape.Width, shape.Height, shape.TextFrame.Orientation)
                 For Each table In shape.TextFrame.TextRange.Tables
                     For Each cell In table.Cells
-                        Console.WriteLine("    cell {0}: ""{1}"" in {2} {3} pt", cell.Key, cell.Value.Range.Text.Replace(vbVerticalTab, vbLf & "      "), cell.Value.Range.Font.Name, cell.Value.Range.Font.Size)
+                        If cell.Value.Range.Text <> "" Then Console.WriteLine("    cell {0}: ""{1}"" in {2} {3} pt", cell.Key, cell.Value.Range.Text.Replace(vbVerticalTab, vbLf & "      "), cell.Value.Range.Font.Name, cell.Value.Range.Font.Size)
                         For Each picture In cell.Value.Range.InlineShapes.Items
                             Console.WriteLine("    cell {0}: picture {1}, {2} x {3} pt", cell.Key, picture.FileName, picture.Width, picture.Height)
                         Next
@@ -267,15 +267,16 @@ Namespace Microsoft.Office.Interop.Word
         ''' </summary>
         Friend Sub Load(part As XDocument)
             Dim Find = Function(e As XElement, name As String) e.Descendants().FirstOrDefault(Function(d) d.Name.LocalName = name)
-            Dim Points = Function(e As XElement, attribute As String) If(e Is Nothing, 0, CSng(e.Attribute(attribute)) / 12700)
+            Dim Offset = Function(e As XElement, axis As String) If(Find(e, axis) Is Nothing, 0, CSng(Find(Find(e, axis), "posOffset").Value) / 12700)
+            Dim Extent = Function(e As XElement, attribute As String) CSng(Find(e, "extent").Attribute(attribute)) / 12700
             For Each element In part.Descendants().Where(Function(e) e.Name.LocalName = "anchor" OrElse e.Name.LocalName = "inline")
                 Items.Add(New Shape(Me) With {
                     .Name = Find(element, "docPr").Attribute("name").Value,
                     .Type = If(Find(element, "txbx") Is Nothing, MsoShapeType.msoPicture, MsoShapeType.msoTextBox),
-                    .Left = If(Find(element, "positionH") Is Nothing, 0, CSng(Find(Find(element, "positionH"), "posOffset").Value) / 12700),
-                    .Top = If(Find(element, "positionV") Is Nothing, 0, CSng(Find(Find(element, "positionV"), "posOffset").Value) / 12700),
-                    .Width = Points(Find(element, "extent"), "cx"),
-                    .Height = Points(Find(element, "extent"), "cy")})
+                    .Left = Offset(element, "positionH"),
+                    .Top = Offset(element, "positionV"),
+                    .Width = Extent(element, "cx"),
+                    .Height = Extent(element, "cy")})
             Next
         End Sub
     End Class
