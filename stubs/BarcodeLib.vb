@@ -8,8 +8,7 @@ Namespace BarcodeLib.Barcode
         Public Property Data As String
 
         Public Function drawBarcode() As Bitmap
-            Dim symbol = DataMatrixSymbol.Encode(Data)
-            Return DataMatrixSymbol.Draw(symbol, (symbol.Width + 2) * ModuleSize, (symbol.Height + 2) * ModuleSize)
+            Return DataMatrixSymbol.Draw(Data, ModuleSize, ModuleSize)
         End Function
     End Class
 End Namespace

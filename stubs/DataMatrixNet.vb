@@ -8,7 +8,6 @@ Namespace DataMatrix.net
     Public Class DmtxImageEncoderOptions
         ''' <summary>Pixels a module.</summary>
         Public Property ModuleSize As Integer = 5
-        ''' <summary>Modules of quiet zone on each side.</summary>
         Public Property MarginSize As Integer = 1
         Public Property BackColor As Color = Color.White
         Public Property ForeColor As Color = Color.Black
@@ -18,12 +17,11 @@ Namespace DataMatrix.net
     Public Class DmtxImageEncoder
         ''' <summary>
         ''' The symbol of text drawn with the default options: the smallest square symbol that
-        ''' holds it, ModuleSize pixels a module.
+        ''' holds it, ModuleSize pixels a module, with one module of quiet zone.
         ''' </summary>
         Public Function EncodeImage(text As String) As Bitmap
             Dim options As New DmtxImageEncoderOptions()
-            Dim symbol = DataMatrixSymbol.Encode(text)
-            Return DataMatrixSymbol.Draw(symbol, (symbol.Width + 2 * options.MarginSize) * options.ModuleSize, (symbol.Height + 2 * options.MarginSize) * options.ModuleSize)
+            Return DataMatrixSymbol.Draw(text, options.ModuleSize, options.ModuleSize)
         End Function
     End Class
 End Namespace

@@ -12,6 +12,12 @@ Friend Module DataMatrixSymbol
         Return New DataMatrixWriter().encode(text, BarcodeFormat.DATA_MATRIX, 0, 0)
     End Function
 
+    ''' <summary>The symbol of text, moduleWidth × moduleHeight pixels a module.</summary>
+    Function Draw(text As String, moduleWidth As Integer, moduleHeight As Integer) As Bitmap
+        Dim symbol = Encode(text)
+        Return Draw(symbol, (symbol.Width + 2) * moduleWidth, (symbol.Height + 2) * moduleHeight)
+    End Function
+
     ''' <summary>
     ''' Draws symbol black on white into a width × height bitmap, with a quiet zone of one module
     ''' around it and each module as large as fits, centred.

@@ -16,8 +16,7 @@ Namespace KeepAutomation.Barcode.Bean
         Public Property Y As Integer = 1
 
         Public Function generateBarcodeToBitmap() As Bitmap
-            Dim symbol = DataMatrixSymbol.Encode(CodeToEncode)
-            Return DataMatrixSymbol.Draw(symbol, (symbol.Width + 2) * X, (symbol.Height + 2) * Y)
+            Return DataMatrixSymbol.Draw(CodeToEncode, X, Y)
         End Function
 
         Public Sub generateBarcodeToImageFile(fileName As String)
