@@ -27,7 +27,7 @@ Partial Class Form1
         Me.txtDokumentID = New System.Windows.Forms.TextBox()
         Me.txtScanType = New System.Windows.Forms.TextBox()
         Me.FormularNr = New System.Windows.Forms.Label()
-        Me.cbboxFormualrNr = New System.Windows.Forms.ComboBox()
+        Me.cbboxFormularNr = New System.Windows.Forms.ComboBox()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.txtAuth = New System.Windows.Forms.TextBox()
         Me.txtBPNr = New System.Windows.Forms.TextBox()
@@ -51,7 +51,7 @@ Partial Class Form1
         Me.ComboBox2 = New System.Windows.Forms.ComboBox()
         Me.Label11 = New System.Windows.Forms.Label()
         Me.Label12 = New System.Windows.Forms.Label()
-        Me.cbboxFormuar = New System.Windows.Forms.ComboBox()
+        Me.cbboxFormular = New System.Windows.Forms.ComboBox()
         Me.Button1 = New System.Windows.Forms.Button()
         Me.txtDelimiter = New System.Windows.Forms.TextBox()
         Me.Label13 = New System.Windows.Forms.Label()
@@ -117,14 +117,14 @@ Partial Class Form1
         Me.FormularNr.TabIndex = 4
         Me.FormularNr.Text = "FormularNr"
         '
-        'cbboxFormualrNr
+        'cbboxFormularNr
         '
-        Me.cbboxFormualrNr.FormattingEnabled = True
-        Me.cbboxFormualrNr.Items.AddRange(New Object() {"0001", "0002", "0003", "0004"})
-        Me.cbboxFormualrNr.Location = New System.Drawing.Point(133, 89)
-        Me.cbboxFormualrNr.Name = "cbboxFormualrNr"
-        Me.cbboxFormualrNr.Size = New System.Drawing.Size(81, 21)
-        Me.cbboxFormualrNr.TabIndex = 5
+        Me.cbboxFormularNr.FormattingEnabled = True
+        Me.cbboxFormularNr.Items.AddRange(New Object() {"0001", "0002", "0003", "0004"})
+        Me.cbboxFormularNr.Location = New System.Drawing.Point(133, 89)
+        Me.cbboxFormularNr.Name = "cbboxFormularNr"
+        Me.cbboxFormularNr.Size = New System.Drawing.Size(81, 21)
+        Me.cbboxFormularNr.TabIndex = 5
         '
         'Label2
         '
@@ -319,15 +319,15 @@ Partial Class Form1
         Me.Label12.TabIndex = 28
         Me.Label12.Text = "Formular"
         '
-        'cbboxFormuar
+        'cbboxFormular
         '
-        Me.cbboxFormuar.FormattingEnabled = True
-        Me.cbboxFormuar.Items.AddRange(New Object() {"Basisvertrag", "Zeichnungsregelung", "Vollmacht"})
-        Me.cbboxFormuar.Location = New System.Drawing.Point(429, 139)
-        Me.cbboxFormuar.Name = "cbboxFormuar"
-        Me.cbboxFormuar.Size = New System.Drawing.Size(165, 21)
-        Me.cbboxFormuar.TabIndex = 29
-        Me.cbboxFormuar.Visible = False
+        Me.cbboxFormular.FormattingEnabled = True
+        Me.cbboxFormular.Items.AddRange(New Object() {"Basisvertrag", "Zeichnungsregelung", "Vollmacht"})
+        Me.cbboxFormular.Location = New System.Drawing.Point(429, 139)
+        Me.cbboxFormular.Name = "cbboxFormular"
+        Me.cbboxFormular.Size = New System.Drawing.Size(165, 21)
+        Me.cbboxFormular.TabIndex = 29
+        Me.cbboxFormular.Visible = False
         '
         'Button1
         '
@@ -513,7 +513,7 @@ Partial Class Form1
         Me.Controls.Add(Me.txtDelimiter)
         Me.Controls.Add(Me.Label13)
         Me.Controls.Add(Me.Button1)
-        Me.Controls.Add(Me.cbboxFormuar)
+        Me.Controls.Add(Me.cbboxFormular)
         Me.Controls.Add(Me.Label12)
         Me.Controls.Add(Me.Label11)
         Me.Controls.Add(Me.ComboBox2)
@@ -537,7 +537,7 @@ Partial Class Form1
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.txtAuth)
         Me.Controls.Add(Me.Label2)
-        Me.Controls.Add(Me.cbboxFormualrNr)
+        Me.Controls.Add(Me.cbboxFormularNr)
         Me.Controls.Add(Me.FormularNr)
         Me.Controls.Add(Me.txtScanType)
         Me.Controls.Add(Me.txtDokumentID)
@@ -555,7 +555,7 @@ Partial Class Form1
     Friend WithEvents txtDokumentID As System.Windows.Forms.TextBox
     Friend WithEvents txtScanType As System.Windows.Forms.TextBox
     Friend WithEvents FormularNr As System.Windows.Forms.Label
-    Friend WithEvents cbboxFormualrNr As System.Windows.Forms.ComboBox
+    Friend WithEvents cbboxFormularNr As System.Windows.Forms.ComboBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents txtAuth As System.Windows.Forms.TextBox
     Friend WithEvents txtBPNr As System.Windows.Forms.TextBox
@@ -579,7 +579,7 @@ Partial Class Form1
     Friend WithEvents ComboBox2 As System.Windows.Forms.ComboBox
     Friend WithEvents Label11 As System.Windows.Forms.Label
     Friend WithEvents Label12 As System.Windows.Forms.Label
-    Friend WithEvents cbboxFormuar As System.Windows.Forms.ComboBox
+    Friend WithEvents cbboxFormular As System.Windows.Forms.ComboBox
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Private WithEvents txtDelimiter As System.Windows.Forms.TextBox
     Private WithEvents Label13 As System.Windows.Forms.Label

@@ -16,7 +16,7 @@ Public Class Form1
     ''' <summary>
     ''' 2.8346456695 is 72 / 25.4, e.g. a size field of 10 gives 28.35.
     ''' </summary>
-    Private IMGISZE_pOINT As Double = 2.8346456695
+    Private PointsPerMillimeter As Double = 2.8346456695
     Private Barcodevalue As String
     ''' <summary>
     ''' Stays True until Form1_Load has restored the settings, so the TextChanged and
@@ -30,17 +30,17 @@ Public Class Form1
         cbboxfontsize.SelectedIndex = 1
 
         ComboBox2.SelectedIndex = 0
-        cbboxFormuar.SelectedIndex = 0
-        cbboxFormualrNr.SelectedIndex = 0
+        cbboxFormular.SelectedIndex = 0
+        cbboxFormularNr.SelectedIndex = 0
         ComboBox2.SelectedIndex = 0
         ' The font list must be filled before cbboxFont.Text is restored from the settings.
         BindCombo()
-        cbboxFormualrNr.Text = My.Settings.FormNr
+        cbboxFormularNr.Text = My.Settings.FormNr
         ComboBox2.SelectedIndex = My.Settings.Barcodetype
         cbboxFont.Text = My.Settings.Fontname
         cbboxfontsize.Text = My.Settings.Fontsize
 
-        ' This ID has 22 characters. Generage_BarcodeImage and ins_Barcode both read the 16
+        ' This ID has 22 characters. Generate_BarcodeImage and ins_Barcode both read the 16
         ' characters starting at index 6.
         txtDokumentID.Text = "OFFEDK0002014007124275"
 
@@ -49,17 +49,17 @@ Public Class Form1
         TXTBCWidth.Text = My.Settings.BCWidth
         TXTBCHeight.Text = My.Settings.BCHeigh
         txtbckantenlänge.Text = My.Settings.BCKante
-        ' onload must be cleared before the first Generage_BarcodeImage call. AutoSizeImage
+        ' onload must be cleared before the first Generate_BarcodeImage call. AutoSizeImage
         ' returns Nothing while it is True, and the preview would then have no barcode image to
         ' lay out.
         onload = False
-        Generage_BarcodeImage()
+        Generate_BarcodeImage()
     End Sub
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
-        Dim Protecttion_off = False
+        Dim Protection_off = False
         ProgressBar1.Value = 0
-        Generage_BarcodeImage()
+        Generate_BarcodeImage()
         BarcodeFormatn = ComboBox2.SelectedIndex
         objWord = CreateObject("Word.Application")
         ' Documents.Add creates a new document based on the chosen file, so the file itself is not
@@ -70,12 +70,12 @@ Public Class Form1
         ' Protection is lifted only if the document has some.
         If docWord.ProtectionType <> Word.WdProtectionType.wdNoProtection Then
             docWord.Unprotect("<document-password>")
-            Protecttion_off = True
+            Protection_off = True
         End If
         Generate_Barcodes()
         ' Re-protection always uses wdAllowOnlyFormFields, and any failure while re-protecting is
         ' ignored.
-        If Protecttion_off Then
+        If Protection_off Then
             Try
                 docWord.Protect(Word.WdProtectionType.wdAllowOnlyFormFields, True, "<document-password>")
             Catch
@@ -282,7 +282,7 @@ Public Class Form1
         Tbl = docWord.Tables.Add(objWord.Selection.HeaderFooter.Shapes(Textboxes(Textboxesi)).TextFrame.TextRange, 1, 2)
         Dim Bildzelle As Integer = If(BarcodeFormatn = 0 Or BarcodeFormatn = 3, 2, 1)
         Dim Bild = Tbl.Cell(1, Bildzelle).Range.InlineShapes.AddPicture("h:\tssettings\img1.png")
-        Bild.Width = txtbckantenlänge.Text * 10 * IMGISZE_pOINT
+        Bild.Width = txtbckantenlänge.Text * 10 * PointsPerMillimeter
         Bild.Height = Bild.Width
         With Tbl.Cell(1, 3 - Bildzelle).Range
             .Text = BarcodeBeschriftung
@@ -331,7 +331,7 @@ Public Class Form1
         Select Case ComboBox2.SelectedIndex
             Case 0, 1
                 Try
-                    ImageSize = IMGISZE_pOINT * TXTBCHeight.Text
+                    ImageSize = PointsPerMillimeter * TXTBCHeight.Text
 
                 Catch
                     ImageSize = 39
@@ -339,7 +339,7 @@ Public Class Form1
                 End Try
             Case 2, 3
                 Try
-                    ImageSize = IMGISZE_pOINT * TXTBCWidth.Text
+                    ImageSize = PointsPerMillimeter * TXTBCWidth.Text
 
                 Catch
                     ImageSize = 39
@@ -361,7 +361,7 @@ Public Class Form1
                 Dim ImpObjekt As System.Drawing.Bitmap = barcode.generateBarcodeToBitmap()
                 ' The edge length field is labelled cm. 37.795275593333 is 96 / 2.54, so 2 cm
                 ' gives 75.59, stored as 76 pixels. An empty or non-numeric field throws here.
-                ImageSize = TxtBCKantenlänge.Text * 37.795275593333
+                ImageSize = txtbckantenlänge.Text * 37.795275593333
                 ImpObjekt = AutoSizeImage(ImpObjekt, ImageSize, ImageSize, True)
 
 
@@ -388,7 +388,7 @@ Public Class Form1
 
                 found.Width = (ImpObjekt.Width / 3) * 2
                 found.Height = (ImpObjekt.Height / 3) * 2
-                ImageSize = TxtBCKantenlänge.Text * 37.795275593333
+                ImageSize = txtbckantenlänge.Text * 37.795275593333
                 ImpObjekt = AutoSizeImage(ImpObjekt, ImageSize, ImageSize, True)
                 width = ImpObjekt.Width
                 Height = ImpObjekt.Height
@@ -401,7 +401,7 @@ Public Class Form1
                 bx.Symbology = Fath.bcType.enmDataMatrix
                 bx.Data = Barcodevalue
                 Dim BarcodeImage = bx.Image(bx.GetMinimalHeight * 3, bx.GetMinimalWidth * 3)
-                imagesize = TxtBCKantenlänge.Text * 37.795275593333
+                ImageSize = txtbckantenlänge.Text * 37.795275593333
                 BarcodeImage = AutoSizeImage(BarcodeImage, ImageSize, ImageSize, True)
                 width = BarcodeImage.Width
                 Height = BarcodeImage.Height
@@ -413,7 +413,7 @@ Public Class Form1
                 BarcodeLib_Barcode.Data = Barcodevalue
                 Dim Bild_Barcode = BarcodeLib_Barcode.drawBarcode
 
-                ImageSize = TxtBCKantenlänge.Text * 37.795275593333
+                ImageSize = txtbckantenlänge.Text * 37.795275593333
                 Bild_Barcode = AutoSizeImage(Bild_Barcode, ImageSize, ImageSize, True)
                 width = Bild_Barcode.Width
                 Height = Bild_Barcode.Height
@@ -441,7 +441,7 @@ Public Class Form1
                     txtbckantenlänge.Text = 2
                 End If
 
-                ImageSize = TxtBCKantenlänge.Text * 37.795275593333
+                ImageSize = txtbckantenlänge.Text * 37.795275593333
                 img = AutoSizeImage(img, ImageSize, ImageSize, True)
                 width = img.Width
                 Height = img.Height
@@ -477,14 +477,14 @@ Public Class Form1
         Return newImage
     End Function
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
-        Generage_BarcodeImage()
+        Generate_BarcodeImage()
     End Sub
     ''' <summary>
     ''' Builds the payload from the scan type, the 16-character ID part, the form number, the
     ''' reference, the BP number and the four person numbers. Each is followed by the delimiter
     ''' except the last.
     ''' </summary>
-    Public Sub Generage_BarcodeImage()
+    Public Sub Generate_BarcodeImage()
         Dim Barcode_value As String
         Dim Barcode_value_1 As String
 
@@ -504,7 +504,7 @@ Public Class Form1
             Barcode_value = Barcode_value & txtDokumentID.Text.Substring(6, 16) & txtDelimiter.Text
             Barcode_value_1 = txtDokumentID.Text.Substring(6, 16)
         End If
-        Barcode_value = Barcode_value & cbboxFormualrNr.Text & txtDelimiter.Text
+        Barcode_value = Barcode_value & cbboxFormularNr.Text & txtDelimiter.Text
 
         Barcode_value = Barcode_value & txtAuth.Text & txtDelimiter.Text
 
@@ -612,7 +612,7 @@ Public Class Form1
                 GraficX.DrawImage(ImpObjekt, New Point(width - ImpObjekt.Width, 0))
                 ' Shows the box size as edge × 3 × 2.8346 × 10 by edge × 2.8346 × 10, e.g. 2 cm
                 ' gives "170 * 57". The vertical formats swap the two figures.
-                lbltextboxgroesse.Text = System.Math.Round(TxtBCKantenlänge.Text * 3 * IMGISZE_pOINT * 10, 0).ToString & " * " & (System.Math.Round(TxtBCKantenlänge.Text * IMGISZE_pOINT * 10, 0)).ToString
+                lbltextboxgroesse.Text = System.Math.Round(txtbckantenlänge.Text * 3 * PointsPerMillimeter * 10, 0).ToString & " * " & (System.Math.Round(txtbckantenlänge.Text * PointsPerMillimeter * 10, 0)).ToString
 
             Case 1
                 GraficX.FillRectangle(BrushWhite, 0, 0, width + 26, Height + 26)
@@ -621,7 +621,7 @@ Public Class Form1
                 GraficX.DrawString(BarcodeBeschriftung, label_line_1, BrushBlack, posB)
                 ' In this layout the barcode and caption sit 13 px lower.
                 GraficX.DrawImage(ImpObjekt, New Point(0, 13))
-                lbltextboxgroesse.Text = System.Math.Round(TxtBCKantenlänge.Text * 3 * IMGISZE_pOINT * 10, 0).ToString & " * " & (System.Math.Round(TxtBCKantenlänge.Text * IMGISZE_pOINT * 10, 0)).ToString
+                lbltextboxgroesse.Text = System.Math.Round(txtbckantenlänge.Text * 3 * PointsPerMillimeter * 10, 0).ToString & " * " & (System.Math.Round(txtbckantenlänge.Text * PointsPerMillimeter * 10, 0)).ToString
             Case 2
                 ' Only width × Height is filled, so the 25 px margin stays transparent in the
                 ' vertical formats.
@@ -632,7 +632,7 @@ Public Class Form1
                 GraficX.DrawImage(ImpObjekt, New Point(0, 0))
                 ' The clockwise quarter turn moves the left-hand barcode to the top.
                 imgGraficX.RotateFlip(RotateFlipType.Rotate90FlipNone)
-                lbltextboxgroesse.Text = System.Math.Round(TxtBCKantenlänge.Text * IMGISZE_pOINT * 10, 0).ToString & " * " & (System.Math.Round(TxtBCKantenlänge.Text * 3 * IMGISZE_pOINT * 10, 0)).ToString
+                lbltextboxgroesse.Text = System.Math.Round(txtbckantenlänge.Text * PointsPerMillimeter * 10, 0).ToString & " * " & (System.Math.Round(txtbckantenlänge.Text * 3 * PointsPerMillimeter * 10, 0)).ToString
             Case 3
                 Dim sformat As New StringFormat()
                 sformat.Alignment = StringAlignment.Far
@@ -644,7 +644,7 @@ Public Class Form1
                 GraficX.DrawImage(ImpObjekt, New Point(width - ImpObjekt.Width, 0))
                 ' The clockwise quarter turn moves the right-hand barcode to the bottom.
                 imgGraficX.RotateFlip(RotateFlipType.Rotate90FlipNone)
-                lbltextboxgroesse.Text = System.Math.Round(TxtBCKantenlänge.Text * IMGISZE_pOINT * 10, 0).ToString & " * " & (System.Math.Round(TxtBCKantenlänge.Text * 3 * IMGISZE_pOINT * 10, 0)).ToString
+                lbltextboxgroesse.Text = System.Math.Round(txtbckantenlänge.Text * PointsPerMillimeter * 10, 0).ToString & " * " & (System.Math.Round(txtbckantenlänge.Text * 3 * PointsPerMillimeter * 10, 0)).ToString
 
             Case 22
                 GraficX.FillRectangle(BrushWhite, 0, 0, width, Height)
@@ -698,7 +698,7 @@ Public Class Form1
         Dim am_winkel As Integer = 270
 
         Dim TextSize As SizeF
-        Dim x_krord As Single = 30
+        Dim x_kord As Single = 30
         Dim y_kord As Single = 50
         TextSize = g.MeasureString(x, New Font(bildfont, bildfontsize))
 
@@ -708,12 +708,12 @@ Public Class Form1
         'Einbindung Raum im Rechteckt
         textFormat.Alignment = StringAlignment.Near
         textFormat.LineAlignment = StringAlignment.Near
-        Dim stringRect As New RectangleF(x_krord, y_kord, WidthText, HeightText)
+        Dim stringRect As New RectangleF(x_kord, y_kord, WidthText, HeightText)
         Dim sizeer2 As SizeF = g.MeasureString(ss, New Font(bildfont, bildfontsize), 0, textFormat)
 
-        g.TranslateTransform(-WidthText \ 2 - x_krord, -HeightText \ 2 - y_kord, Drawing2D.MatrixOrder.Append)
+        g.TranslateTransform(-WidthText \ 2 - x_kord, -HeightText \ 2 - y_kord, Drawing2D.MatrixOrder.Append)
         g.RotateTransform(am_winkel, Drawing2D.MatrixOrder.Append)
-        g.TranslateTransform((WidthText \ 2) + x_krord, HeightText \ 2 + y_kord, Drawing2D.MatrixOrder.Append)
+        g.TranslateTransform((WidthText \ 2) + x_kord, HeightText \ 2 + y_kord, Drawing2D.MatrixOrder.Append)
 
         g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
         g.DrawString(x, New Font(bildfont, bildfontsize), Brushes.Black, stringRect, textFormat)
@@ -733,7 +733,7 @@ Public Class Form1
     ''' <summary>
     ''' txtBCTop and TXTBCLeft are not in this list, so editing them does not redraw the preview.
     ''' </summary>
-    Private Sub txtDelimiter_TextChanged(sender As System.Object, e As System.EventArgs) Handles TXTBCHeight.TextChanged, txtBPNr.TextChanged, txtAuth.TextChanged, cbboxFont.TextChanged, txtScanType.TextChanged, txtpnr1.TextChanged, txtPnr3.TextChanged, txtpnr2.TextChanged, txtPnr4.TextChanged, TXTBCWidth.TextChanged, txtDelimiter.TextChanged, cbboxFormualrNr.TextChanged, cbboxfontsize.TextChanged, txtDokumentID.TextChanged, txtbckantenlänge.TextChanged
+    Private Sub txtDelimiter_TextChanged(sender As System.Object, e As System.EventArgs) Handles TXTBCHeight.TextChanged, txtBPNr.TextChanged, txtAuth.TextChanged, cbboxFont.TextChanged, txtScanType.TextChanged, txtpnr1.TextChanged, txtPnr3.TextChanged, txtpnr2.TextChanged, txtPnr4.TextChanged, TXTBCWidth.TextChanged, txtDelimiter.TextChanged, cbboxFormularNr.TextChanged, cbboxfontsize.TextChanged, txtDokumentID.TextChanged, txtbckantenlänge.TextChanged
         If onload Then
 
         Else
@@ -741,7 +741,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub cbboxFormualrNr_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cbboxFormualrNr.SelectedIndexChanged
+    Private Sub cbboxFormularNr_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cbboxFormularNr.SelectedIndexChanged
 
     End Sub
 
@@ -771,7 +771,7 @@ Public Class Form1
     End Sub
 
 
-    Private Sub ComboBox1_DrawItem(sender As System.Object, e As System.Windows.Forms.DrawItemEventArgs) Handles cbboxFont.DrawItem
+    Private Sub cbboxFont_DrawItem(sender As System.Object, e As System.Windows.Forms.DrawItemEventArgs) Handles cbboxFont.DrawItem
         Dim bForeColor As Brush
 
         e.DrawBackground()
@@ -822,7 +822,7 @@ Public Class Form1
         My.Settings.BCLeft = TXTBCLeft.Text
         My.Settings.BCHeigh = TXTBCHeight.Text
         My.Settings.BCWidth = TXTBCWidth.Text
-        My.Settings.FormNr = cbboxFormualrNr.Text
+        My.Settings.FormNr = cbboxFormularNr.Text
         My.Settings.Barcodetype = ComboBox2.SelectedIndex
         My.Settings.BCKante = txtbckantenlänge.Text
     End Sub

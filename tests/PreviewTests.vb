@@ -12,7 +12,7 @@ Public Class PreviewTests
         appSettings("BCType") = name
     End Sub
 
-    ''' <summary>Reads the barcode that Generage_BarcodeImage saved for the preview and for Word.</summary>
+    ''' <summary>Reads the barcode that Generate_BarcodeImage saved for the preview and for Word.</summary>
     Private Shared Function ReadBack() As String
         Dim reader As New BarcodeReader()
         reader.Options.TryHarder = True

@@ -22,7 +22,7 @@ Public Class ParameterSichernTests
         Try
             Using form As New Form1()
                 form.Show()
-                Dim fields = {form.cbboxFont, form.cbboxfontsize, form.txtBCTop, form.TXTBCLeft, form.TXTBCWidth, form.TXTBCHeight, form.cbboxFormualrNr, form.txtbckantenlänge}
+                Dim fields = {form.cbboxFont, form.cbboxfontsize, form.txtBCTop, form.TXTBCLeft, form.TXTBCWidth, form.TXTBCHeight, form.cbboxFormularNr, form.txtbckantenlänge}
                 For i = 0 To fields.Length - 1
                     fields(i).Text = values(i)
                 Next
@@ -31,7 +31,7 @@ Public Class ParameterSichernTests
             End Using
             Using form As New Form1()
                 form.Show()
-                Assert.Equal(values, {form.cbboxFont.Text, form.cbboxfontsize.Text, form.txtBCTop.Text, form.TXTBCLeft.Text, form.TXTBCWidth.Text, form.TXTBCHeight.Text, form.cbboxFormualrNr.Text, form.txtbckantenlänge.Text})
+                Assert.Equal(values, {form.cbboxFont.Text, form.cbboxfontsize.Text, form.txtBCTop.Text, form.TXTBCLeft.Text, form.TXTBCWidth.Text, form.TXTBCHeight.Text, form.cbboxFormularNr.Text, form.txtbckantenlänge.Text})
                 Assert.Equal(3, form.ComboBox2.SelectedIndex)
             End Using
         Finally
