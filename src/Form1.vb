@@ -524,8 +524,8 @@ Public Class Form1
 
 
         ''Einstellung Fonts etc
-        Dim Backcolor = System.Drawing.Color.Black
-        Dim Forecolor = System.Drawing.Color.White
+        Dim Forecolor = System.Drawing.Color.Black
+        Dim Backcolor = System.Drawing.Color.White
         Dim fontname As String = cbboxFont.Text
         Dim FontSize As Integer = cbboxfontsize.Text
         Dim Height As Integer
@@ -589,10 +589,8 @@ Public Class Form1
         ' A 25 px margin is added on both axes.
         Dim imgGraficX As New System.Drawing.Bitmap(width + 25, Height + 25)
         Dim GraficX As Graphics = Graphics.FromImage(imgGraficX)
-        ' BrushBlack is built from Backcolor (black) and draws the caption. BrushWhite is built
-        ' from Forecolor (white) and fills the background.
-        Dim BrushBlack As SolidBrush = New SolidBrush(Backcolor)
-        Dim BrushWhite As SolidBrush = New SolidBrush(Forecolor)
+        Dim BrushBlack As SolidBrush = New SolidBrush(Forecolor)
+        Dim BrushWhite As SolidBrush = New SolidBrush(Backcolor)
         BarcodeFormatn = ComboBox2.SelectedIndex
         Select Case BarcodeFormatn
             Case 0
