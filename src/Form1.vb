@@ -12,7 +12,6 @@ Imports KeepAutomation.Barcode.Bean
 
 
 Public Class Form1
-    Private Pixel = 1.3333333333333
     ''' <summary>
     ''' 2.8346456695 is 72 / 25.4, e.g. a size field of 10 gives 28.35.
     ''' </summary>
@@ -96,20 +95,11 @@ Public Class Form1
     Dim Textboxes(100) As String
     Dim Textboxesi As Integer
 
-    Dim BarcodeType As Integer
-    Dim BarcodeContent As String
     Dim BarcodeFormatn As String
     Dim BarcodeBeschriftung As String
-    'Public_barcodeleft
     Dim Public_barcodeleft
-
-    'Public_barcodetop
     Dim Public_barcodetop
-
-    'Public_barcodewidth
     Dim Public_barcodewidth As Double
-
-    'Public_barcodeheight
     Dim Public_barcodeheight
 
     Dim Tbl As Microsoft.Office.Interop.Word.Table
@@ -163,11 +153,8 @@ Public Class Form1
 
     End Sub
 
-    Dim BarTextOut As String, BarTextIn As String
-    Dim DoCheckSum As Integer
-    Dim TempString As String, CharValue As Long, II As Integer, Sum As Long
-    Dim barcodeout
-    Dim CheckSum As Integer
+    Dim BarTextOut As String
+    Dim TempString As String, CharValue As Long, II As Integer
     Private Sub ins_Barcode()
         ' This needs a document ID of at least 22 characters, unlike the preview, which pads
         ' shorter IDs. The Word caption uses a vertical tab, which Word shows as a line break, and
@@ -315,11 +302,9 @@ Public Class Form1
                 BarTextOut = BarTextOut & Chr(CharValue + 71)
             End If
         Next
-        barcodeout = "{" & BarTextOut & "} "
-        Return barcodeout
+        Return "{" & BarTextOut & "} "
     End Function
     Sub datamatrix_generator()
-        Dim ForeColor As System.Drawing.Color
 
     End Sub
     Function Datamatrix_Generator_1(ByRef Height As Integer, ByRef width As Integer) As System.Drawing.Image
@@ -375,19 +360,15 @@ Public Class Form1
 
                 Dim enc As New DataMatrix.net.DmtxImageEncoder()
                 Dim opt As New DataMatrix.net.DmtxImageEncoderOptions()
-                Dim found As System.Drawing.Size
 
                 opt.ModuleSize = 1
                 opt.MarginSize = 1
                 opt.BackColor = Color.White
                 opt.ForeColor = Color.Black
                 opt.SizeIdx = DataMatrix.net.DmtxSymbolSize.DmtxSymbol12x12
-                Dim Bitmap = enc.EncodeImage(Barcodevalue)
-                Dim ImpObjekt As System.Drawing.Image = Bitmap
+                Dim ImpObjekt As System.Drawing.Image = enc.EncodeImage(Barcodevalue)
                 ImpObjekt = AutoSizeImage(ImpObjekt, ImageSize, ImageSize, True)
 
-                found.Width = (ImpObjekt.Width / 3) * 2
-                found.Height = (ImpObjekt.Height / 3) * 2
                 ImageSize = txtbckantenlänge.Text * 37.795275593333
                 ImpObjekt = AutoSizeImage(ImpObjekt, ImageSize, ImageSize, True)
                 width = ImpObjekt.Width
@@ -457,14 +438,14 @@ Public Class Form1
     Public Shared Function ResizeImage(ByVal image As System.Drawing.Image, ByVal size As System.Drawing.Size, Optional ByVal preserveAspectRatio As Boolean = True) As System.Drawing.Image
         Dim newWidth As Integer
         Dim newHeight As Integer
-        If (preserveAspectRatio = True) Then
+        If preserveAspectRatio Then
             Dim originalWidth As Integer = image.Width
             Dim originalHeight As Integer = image.Height
-            Dim percentWidth As Single = CSng(size.Width) / CSng(originalWidth)
-            Dim percentHeight As Single = CSng(size.Height) / CSng(originalHeight)
-            Dim percent As Single = (If((percentHeight < percentWidth), percentHeight, percentWidth))
-            newWidth = CInt((originalWidth * percent))
-            newHeight = CInt((originalHeight * percent))
+            Dim percentWidth As Single = size.Width / originalWidth
+            Dim percentHeight As Single = size.Height / originalHeight
+            Dim percent As Single = If(percentHeight < percentWidth, percentHeight, percentWidth)
+            newWidth = CInt(originalWidth * percent)
+            newHeight = CInt(originalHeight * percent)
         Else
             newWidth = size.Width
             newHeight = size.Height
@@ -515,7 +496,6 @@ Public Class Form1
         Barcode_value = Barcode_value & txtPnr3.Text & txtDelimiter.Text
         Barcode_value = Barcode_value & txtPnr4.Text
 
-        BarcodeContent = Barcode_value
 
         Barcodevalue = Barcode_value
         BarcodeFormatn = ComboBox2.SelectedIndex
@@ -689,8 +669,7 @@ Public Class Form1
         imgGraficX = Nothing
 
     End Sub
-    Public Function Insert_text(ByVal ss As String, ByRef g As System.Drawing.Graphics)
-        Dim x = ss
+    Public Sub Insert_text(ByVal ss As String, ByRef g As System.Drawing.Graphics)
         Dim bildfont As String = cbboxFont.Text
         Dim bildfontsize As Integer = cbboxfontsize.Text
         Dim am_winkel As Integer = 270
@@ -698,7 +677,7 @@ Public Class Form1
         Dim TextSize As SizeF
         Dim x_kord As Single = 30
         Dim y_kord As Single = 50
-        TextSize = g.MeasureString(x, New Font(bildfont, bildfontsize))
+        TextSize = g.MeasureString(ss, New Font(bildfont, bildfontsize))
 
         Dim WidthText As Single = TextSize.Width
         Dim HeightText As Single = TextSize.Height * 2
@@ -707,17 +686,16 @@ Public Class Form1
         textFormat.Alignment = StringAlignment.Near
         textFormat.LineAlignment = StringAlignment.Near
         Dim stringRect As New RectangleF(x_kord, y_kord, WidthText, HeightText)
-        Dim sizeer2 As SizeF = g.MeasureString(ss, New Font(bildfont, bildfontsize), 0, textFormat)
 
         g.TranslateTransform(-WidthText \ 2 - x_kord, -HeightText \ 2 - y_kord, Drawing2D.MatrixOrder.Append)
         g.RotateTransform(am_winkel, Drawing2D.MatrixOrder.Append)
         g.TranslateTransform((WidthText \ 2) + x_kord, HeightText \ 2 + y_kord, Drawing2D.MatrixOrder.Append)
 
         g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
-        g.DrawString(x, New Font(bildfont, bildfontsize), Brushes.Black, stringRect, textFormat)
+        g.DrawString(ss, New Font(bildfont, bildfontsize), Brushes.Black, stringRect, textFormat)
 
 
-    End Function
+    End Sub
 
     Private Sub ComboBox2_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ComboBox2.SelectedIndexChanged
         If onload Then
